@@ -62,7 +62,7 @@ Module MDL_Hauptmodul
         Application.EnableVisualStyles()
 
 
-        If My.Computer.Info.OSFullName.Contains("indows 10") = False And My.Computer.Info.OSFullName.Contains("indows 11") = False Then
+        If Environment.OSVersion.Platform = PlatformID.Win32NT And My.Computer.Info.OSFullName.Contains("indows 10") = False And My.Computer.Info.OSFullName.Contains("indows 11") = False Then
             MessageBox.Show("Windows 10 oder Windows 11 erforderlich!", "Windows 10 or Windows 11 expected", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End
         End If
@@ -208,7 +208,8 @@ Module MDL_Hauptmodul
     End Function
 
     Public Function HDDSN() As String
-        Dim WindowsIDD As String = WindowsIdentity.GetCurrent().User.Value
+        ' Mono has no SID for the user (User throws there); its Token is the user's numeric ID.
+        Dim WindowsIDD As String = If(Environment.OSVersion.Platform = PlatformID.Unix, WindowsIdentity.GetCurrent().Token.ToString, WindowsIdentity.GetCurrent().User.Value)
         WindowsIDD = Replace(WindowsIDD, "-", "")
         WindowsIDD = Replace(WindowsIDD, " ", "")
         WindowsIDD = Replace(WindowsIDD, "0", "")
