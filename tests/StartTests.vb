@@ -1,0 +1,58 @@
+''' <summary>Job 1, the start, and job 2, the month view of the main window.</summary>
+Public Class StartTests
+
+    <Fact>
+    Sub Start_SchreibtKategorienfarbenUndLaeuftAlsFreieEdition()
+        Dim Ordner As String = NeuerDatenordner()
+        File.Delete(Path.Combine(Ordner, "settings.SC1"))
+        Dim Titel As String = ""
+        BeimOeffnen(Formulare.FRM_Hauptform, Sub() Titel = Formulare.FRM_Hauptform.Text)
+
+        Main()
+
+        Assert.True(File.Exists(Path.Combine(Ordner, "settings.SC1")))
+        Assert.Equal(Path.Combine(Ordner, "termine.SC1"), TerminDatenbankDatei)
+        Assert.True(DemoModus)
+        Assert.Equal("Simple Calendar - Version 14.06.2024 - Limited FREE Edition", Titel)
+        ' The next start reads the colours back from settings.SC1.
+        Einstellungen(3).KategorieFarbe = Color.Black
+        LadeEinstellungen()
+        Assert.Equal(Color.YellowGreen, Einstellungen(1).KategorieFarbe)
+        Assert.Equal(Color.DeepSkyBlue, Einstellungen(3).KategorieFarbe)
+        Assert.Equal(Color.MediumTurquoise, Einstellungen(8).KategorieFarbe)
+    End Sub
+
+    <Fact>
+    Sub Monatsansicht_ZeigtTageFeiertageUndTermineUndBlaettert()
+        NeuerDatenordner()
+        NeuerTermin(24, Sub(F)
+                            F.TextBox_Langtext.Text = "Bescherung"
+                            F.Button_Schliessen.PerformClick()
+                        End Sub)
+        AktuellerMonat = 12
+        AktuellesJahr = 2026
+
+        ZeigeModal(Formulare.FRM_Hauptform,
+            Sub()
+                ' 1 December 2026 is a Tuesday, so cell 2 holds day 1 and cell 32 day 31.
+                Assert.Equal("Dezember 2026", Formulare.FRM_Hauptform.Label_Monat.Text)
+                Assert.Equal("", DatumsLabel(1).Text)
+                Assert.Equal("1", DatumsLabel(2).Text)
+                Assert.Equal("31", DatumsLabel(32).Text)
+                Assert.Equal("", DatumsLabel(33).Text)
+                Assert.Equal("1. Weihnachtstag", Feiertagslabel(26).Text)
+                Assert.Equal("Bescherung", ListViewContainer(25).Items(0).Text)
+                Assert.Equal(0, ListViewContainer(26).Items.Count)
+
+                Formulare.FRM_Hauptform.Button_Vor.PerformClick()
+                Assert.Equal("Januar 2027", Formulare.FRM_Hauptform.Label_Monat.Text)
+                Assert.Equal("Neujahr", Feiertagslabel(5).Text)
+                Assert.Equal(0, ListViewContainer(25).Items.Count)
+
+                Formulare.FRM_Hauptform.Button_Zurueck.PerformClick()
+                Formulare.FRM_Hauptform.Button_Zurueck.PerformClick()
+                Assert.Equal("November 2026", Formulare.FRM_Hauptform.Label_Monat.Text)
+                Assert.Equal("1", DatumsLabel(7).Text)
+            End Sub)
+    End Sub
+End Class
