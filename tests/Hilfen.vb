@@ -61,6 +61,11 @@ Module Hilfen
         If Fehler IsNot Nothing Then Throw New Exception("Im Formular " & Formular.Name, Fehler)
     End Sub
 
+    ''' <summary>Raises an event of a control as the user's input does, for example OnClick.</summary>
+    Sub Ereignis(Steuerelement As Control, Methode As String)
+        Steuerelement.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(Steuerelement, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>A new appointment on a day of December 2026, as the main window opens it.</summary>
     Sub NeuerTermin(Tag As Integer, Aktion As Action(Of FRM_TerminBearbeiten))
         AktuellerMonat = 12
