@@ -224,8 +224,11 @@ Public Class FRM_TerminBearbeiten
         Else : Termine(GewaehlterEintragIndex).erledigt = False
         End If
 
-        ' The toggle is stored together with the current form contents.
+        ' The toggle is stored together with the current form contents. The link, which
+        ' SpeichereFormularDatenDerTermine clears, stays as it was, so a series or span head keeps it.
+        Dim VerknuepfteID As String = Termine(GewaehlterEintragIndex).VerknuepfteID
         SpeichereFormularDatenDerTermine()
+        Termine(GewaehlterEintragIndex).VerknuepfteID = VerknuepfteID
         SchreibeTermin(GewaehlterEintragIndex)
 
         TermineAlsErledigtMarkieren(Termine(GewaehlterEintragIndex).InterneID, Termine(GewaehlterEintragIndex).erledigt)

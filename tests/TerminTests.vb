@@ -222,6 +222,9 @@ Public Class TerminTests
         GewaehlterEintragIndex = 0
         ZeigeModal(Formulare.FRM_TerminBearbeiten, Sub() Formulare.FRM_TerminBearbeiten.Button_Erledigt.PerformClick())
         Assert.Equal({False, False, False}, TermineIm(12, 2026).Select(Function(T) T.erledigt))
+        ' The head keeps its link: saving it again writes its follow entries anew, not twice.
+        ZeigeModal(Formulare.FRM_TerminBearbeiten, Sub() Formulare.FRM_TerminBearbeiten.Button_Schliessen.PerformClick())
+        Assert.Equal({10, 11, 12}, Tage(TermineIm(12, 2026)))
     End Sub
 
     <Theory>
