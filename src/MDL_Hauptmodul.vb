@@ -45,7 +45,9 @@ Module MDL_Hauptmodul
 
 
     Public Sub Main()
-        If System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length > 1 Then
+        ' Under Mono another instance is listed under the runtime's name; its command line names the program.
+        Dim MonoInstanzen As Integer = If(Environment.OSVersion.Platform = PlatformID.Unix, System.Diagnostics.Process.GetProcesses().Count(Function(P) P.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe")), 0)
+        If System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length + MonoInstanzen > 1 Then
             Dim processes() As Process = System.Diagnostics.Process.GetProcesses()
             For Each processab As Process In processes
                 If processab.ProcessName.Contains("Simple Calendar") Then

@@ -55,4 +55,21 @@ Public Class StartTests
                 Assert.Equal("1", DatumsLabel(7).Text)
             End Sub)
     End Sub
+    <Fact>
+    Sub ZweiterStart_EndetWaehrendDerErsteLaeuft()
+        Dim Programm As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SimpleCalendar.exe") & """") With {
+            .UseShellExecute = False, .WorkingDirectory = NeuerDatenordner()}
+        Dim Erster As Process = Process.Start(Programm)
+        Dim Zweiter As Process = Nothing
+        Try
+            Threading.Thread.Sleep(5000)
+            Zweiter = Process.Start(Programm)
+            Assert.True(Zweiter.WaitForExit(15000))
+            Assert.False(Erster.HasExited)
+        Finally
+            For Each Instanz As Process In {Erster, Zweiter}
+                If Instanz IsNot Nothing AndAlso Not Instanz.HasExited Then Instanz.Kill()
+            Next
+        End Try
+    End Sub
 End Class
