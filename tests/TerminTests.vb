@@ -268,6 +268,7 @@ Public Class TerminTests
         Dim Liste As List(Of MDL_Hauptmodul.TermineStruct) = TermineIm(12, 2026)
         Assert.Equal({4, 9}, Liste.Select(Function(T) T.Kategorie))
         Assert.Equal({Color.OrangeRed.ToArgb, Color.Teal.ToArgb}, Liste.Select(Function(T) T.FarbeINTEGER))
+        Global.SimpleCalendar.My.MySettings.Default.Reload()
         Assert.Equal(Color.Teal.ToArgb, Global.SimpleCalendar.My.MySettings.Default.LastColor.ToArgb)
         NeuerTermin(17, Sub(F) Assert.Equal(Color.Teal.ToArgb, F.Panel_FarbeIndividuell.BackColor.ToArgb))
     End Sub
