@@ -8,6 +8,16 @@ Public Class TerminTests
         Return Liste.Select(Function(T) T.Tag).ToArray()
     End Function
 
+    ''' <summary>A whole-day appointment from Tag to Ende (none: the same day), saved in the edit form.</summary>
+    Private Shared Sub NeuerGanztaegigerTermin(Tag As Integer, Text As String, Optional Ende As String = Nothing)
+        NeuerTermin(Tag, Sub(F)
+                             F.TextBox_Kurztext.Text = Text
+                             Ereignis(F.CheckBox_GanzerTag, "OnClick")
+                             If Ende IsNot Nothing Then F.TextBox_StartUhrzeit_und_EndDatum.Text = Ende
+                             F.Button_Schliessen.PerformClick()
+                         End Sub)
+    End Sub
+
     <Theory>
     <InlineData("9", "09:00", "10:00")>
     <InlineData("1430", "14:30", "15:30")>
@@ -56,17 +66,8 @@ Public Class TerminTests
     <Fact>
     Sub GanzerTag_EinTagUndSpanneMitFolgeeintraegen()
         NeuerDatenordner()
-        NeuerTermin(2, Sub(F)
-                           F.TextBox_Kurztext.Text = "Messe"
-                           Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                           F.Button_Schliessen.PerformClick()
-                       End Sub)
-        NeuerTermin(10, Sub(F)
-                            F.TextBox_Kurztext.Text = "Urlaub"
-                            Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                            F.TextBox_StartUhrzeit_und_EndDatum.Text = "13.12.2026"
-                            F.Button_Schliessen.PerformClick()
-                        End Sub)
+        NeuerGanztaegigerTermin(2, "Messe")
+        NeuerGanztaegigerTermin(10, "Urlaub", "13.12.2026")
 
         Dim Liste As List(Of MDL_Hauptmodul.TermineStruct) = TermineIm(12, 2026)
         Assert.Equal({2, 10, 11, 12, 13}, Tage(Liste))
@@ -81,12 +82,7 @@ Public Class TerminTests
     Sub GanzerTag_UeberEinunddreissigTage_WirdAbgelehnt()
         NeuerDatenordner()
         Using Antworten As New Dialoge()
-            NeuerTermin(10, Sub(F)
-                                F.TextBox_Kurztext.Text = "Kur"
-                                Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                                F.TextBox_StartUhrzeit_und_EndDatum.Text = "20.01.2027"
-                                F.Button_Schliessen.PerformClick()
-                            End Sub)
+            NeuerGanztaegigerTermin(10, "Kur", "20.01.2027")
             Assert.Equal({"Termine können maximal 31 Tage lang sein!"}, Antworten.Texte)
         End Using
         Assert.Empty(TermineIm(12, 2026))
@@ -148,17 +144,8 @@ Public Class TerminTests
                             Ereignis(F.Label_Farbe3, "OnClick")
                             F.Button_Schliessen.PerformClick()
                         End Sub)
-        NeuerTermin(2, Sub(F)
-                           F.TextBox_Kurztext.Text = "Messe"
-                           Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                           F.Button_Schliessen.PerformClick()
-                       End Sub)
-        NeuerTermin(20, Sub(F)
-                            F.TextBox_Kurztext.Text = "Urlaub"
-                            Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                            F.TextBox_StartUhrzeit_und_EndDatum.Text = "22.12.2026"
-                            F.Button_Schliessen.PerformClick()
-                        End Sub)
+        NeuerGanztaegigerTermin(2, "Messe")
+        NeuerGanztaegigerTermin(20, "Urlaub", "22.12.2026")
 
         ZeigeTermin(1, Sub(F)
                            Assert.Equal("Dienstag, 15. Dezember 2026", F.Label_Datum.Text)
@@ -208,12 +195,7 @@ Public Class TerminTests
     <Fact>
     Sub Erledigt_AusAnsichtUndBearbeitung_MitFolgeeintraegen()
         NeuerDatenordner()
-        NeuerTermin(10, Sub(F)
-                            F.TextBox_Kurztext.Text = "Urlaub"
-                            Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                            F.TextBox_StartUhrzeit_und_EndDatum.Text = "12.12.2026"
-                            F.Button_Schliessen.PerformClick()
-                        End Sub)
+        NeuerGanztaegigerTermin(10, "Urlaub", "12.12.2026")
 
         ZeigeTermin(0, Sub(F) F.Button_Erledigt.PerformClick())
         Assert.Equal({True, True, True}, TermineIm(12, 2026).Select(Function(T) T.erledigt))
@@ -232,12 +214,7 @@ Public Class TerminTests
     <InlineData(DialogResult.Yes, 0)>
     Sub Loeschen_NachBestaetigung_MitAllenWiederholungen(Antwort As DialogResult, Bleiben As Integer)
         NeuerDatenordner()
-        NeuerTermin(10, Sub(F)
-                            F.TextBox_Kurztext.Text = "Urlaub"
-                            Ereignis(F.CheckBox_GanzerTag, "OnClick")
-                            F.TextBox_StartUhrzeit_und_EndDatum.Text = "12.12.2026"
-                            F.Button_Schliessen.PerformClick()
-                        End Sub)
+        NeuerGanztaegigerTermin(10, "Urlaub", "12.12.2026")
 
         LadeTermine(12, 2026)
         GewaehlterEintragIndex = 0
