@@ -62,8 +62,9 @@ Module Hilfen
     End Sub
 
     ''' <summary>Raises an event of a control as the user's input does, for example OnClick.</summary>
-    Sub Ereignis(Steuerelement As Control, Methode As String)
-        Steuerelement.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {GetType(EventArgs)}, Nothing).Invoke(Steuerelement, {EventArgs.Empty})
+    Sub Ereignis(Steuerelement As Control, Methode As String, Optional Daten As EventArgs = Nothing)
+        If Daten Is Nothing Then Daten = EventArgs.Empty
+        Steuerelement.GetType().GetMethod(Methode, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {Daten.GetType()}, Nothing).Invoke(Steuerelement, {Daten})
     End Sub
 
     ''' <summary>A new appointment on a day of December 2026, as the main window opens it.</summary>

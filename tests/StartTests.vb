@@ -44,6 +44,20 @@ Public Class StartTests
                 Assert.Equal("Bescherung", ListViewContainer(25).Items(0).Text)
                 Assert.Equal(0, ListViewContainer(26).Items.Count)
 
+                ' A click on an appointment shows it; a click on a day's number makes a new one there.
+                Dim Gezeigt As String = ""
+                BeimOeffnen(Formulare.FRM_Termin, Sub() Gezeigt = Formulare.FRM_Termin.Label_Kurztext.Text)
+                Dim Zeile As Rectangle = ListViewContainer(25).Items(0).Bounds
+                Ereignis(ListViewContainer(25), "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, Zeile.X + 2, Zeile.Y + 2, 0))
+                Assert.Equal("Bescherung", Gezeigt)
+                BeimOeffnen(Formulare.FRM_TerminBearbeiten,
+                            Sub()
+                                Formulare.FRM_TerminBearbeiten.TextBox_Kurztext.Text = "Feier"
+                                Formulare.FRM_TerminBearbeiten.Button_Schliessen.PerformClick()
+                            End Sub)
+                Ereignis(DatumsLabel(17), "OnClick")
+                Assert.Equal("Feier", ListViewContainer(17).Items(0).Text)
+
                 Formulare.FRM_Hauptform.Button_Vor.PerformClick()
                 Assert.Equal("Januar 2027", Formulare.FRM_Hauptform.Label_Monat.Text)
                 Assert.Equal("Neujahr", Feiertagslabel(5).Text)
