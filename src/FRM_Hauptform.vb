@@ -54,6 +54,8 @@ Public Class FRM_Hauptform
         For I As Integer = 0 To MaxTermineLoaded - 1
             ListViewContainer(Termine(I).Tag + Versatz).Items.Add(New ListViewItem(Termine(I).KurzText) With {.Tag = I, .BackColor = Color.FromArgb(Termine(I).FarbeINTEGER)})
         Next
+        ' Mono does not repaint lists changed while a dialog was open; this draws them at once.
+        Panel_Kalender.Refresh()
     End Sub
 
     Private Sub ListViewContainer_MouseUp(sender As Object, e As MouseEventArgs)
