@@ -46,7 +46,14 @@ Module MDL_Hauptmodul
 
     Public Sub Main()
         ' Under Mono another instance is listed under the runtime's name; its command line names the program.
-        Dim MonoInstanzen As Integer = If(Environment.OSVersion.Platform = PlatformID.Unix, System.Diagnostics.Process.GetProcesses().Count(Function(P) P.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe")), 0)
+        ' A process that ends while the list is read is not counted.
+        Dim MonoInstanzen As Integer = If(Environment.OSVersion.Platform = PlatformID.Unix, System.Diagnostics.Process.GetProcesses().Count(Function(P)
+                Try
+                    Return P.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe")
+                Catch
+                    Return False
+                End Try
+            End Function), 0)
         If System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length + MonoInstanzen > 1 Then
             Dim processes() As Process = System.Diagnostics.Process.GetProcesses()
             For Each processab As Process In processes
