@@ -45,16 +45,18 @@ Module MDL_Hauptmodul
 
 
     Public Sub Main()
-        ' Under Mono another instance is listed under the runtime's name; its command line names the program.
-        ' A process that ends while the list is read is not counted.
+        ' Mono lists another instance as "mono-sgen" and this one after the assembly it was started with,
+        ' so there the instances are the mono processes whose command line names the program; one that
+        ' ends meanwhile is not counted.
         Dim MonoInstanzen As Integer = If(Environment.OSVersion.Platform = PlatformID.Unix, System.Diagnostics.Process.GetProcesses().Count(Function(P)
                 Try
-                    Return P.ProcessName.StartsWith("mono") AndAlso File.ReadAllText("/proc/" & P.Id & "/cmdline").Contains(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe")
+                    Dim Befehl() As String = File.ReadAllText("/proc/" & P.Id & "/cmdline").Split(ChrW(0))
+                    Return Path.GetFileName(Befehl(0)).StartsWith("mono") AndAlso Befehl.Any(Function(Teil) Path.GetFileName(Teil) = System.Reflection.Assembly.GetExecutingAssembly().GetName().Name & ".exe")
                 Catch
                     Return False
                 End Try
             End Function), 0)
-        If System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length + MonoInstanzen > 1 Then
+        If If(Environment.OSVersion.Platform = PlatformID.Unix, MonoInstanzen, System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length) > 1 Then
             Dim processes() As Process = System.Diagnostics.Process.GetProcesses()
             For Each processab As Process In processes
                 If processab.ProcessName.Contains("Simple Calendar") Then

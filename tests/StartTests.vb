@@ -71,7 +71,7 @@ Public Class StartTests
     End Sub
     <Fact>
     Sub ZweiterStart_EndetWaehrendDerErsteLaeuft()
-        Dim Programm As New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SimpleCalendar.exe") & """") With {
+        Dim Programm As New ProcessStartInfo("mono", String.Join(" ", {"ShellStart.exe", "SimpleCalendar.exe"}.Select(Function(Datei) """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Datei) & """"))) With {
             .UseShellExecute = False, .WorkingDirectory = NeuerDatenordner()}
         Dim Erster As Process = Process.Start(Programm)
         Dim Zweiter As Process = Nothing
