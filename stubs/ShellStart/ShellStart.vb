@@ -31,8 +31,9 @@ Public Class ShellStart
     ''' </summary>
     Public Shared Function UrlHandler(ByVal __exception As Exception, ByVal startInfo As ProcessStartInfo, ByRef __result As Boolean) As Exception
         Dim Fehler As Win32Exception = TryCast(__exception, Win32Exception)
+        If Fehler Is Nothing OrElse Fehler.NativeErrorCode <> 2 Then Return __exception
         Dim Handler As String = Environment.GetEnvironmentVariable("PATH").Split(":"c).Select(Function(Ordner) Path.Combine(Ordner, "xdg-open")).FirstOrDefault(AddressOf File.Exists)
-        If Fehler Is Nothing OrElse Fehler.NativeErrorCode <> 2 OrElse Handler Is Nothing Then Return __exception
+        If Handler Is Nothing Then Return __exception
         Using Aufruf As Process = Process.Start(New ProcessStartInfo(Handler, """" & startInfo.FileName & """") With {.UseShellExecute = False})
             Aufruf.WaitForExit()
             If Aufruf.ExitCode <> 0 Then Return __exception
