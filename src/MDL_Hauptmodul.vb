@@ -151,9 +151,9 @@ Module MDL_Hauptmodul
                 SchreibeEinstellungen()
                 Exit Sub
             End If
-            Dim fs As FileStream = New FileStream(dirDir, FileMode.Open, FileAccess.Read)
-            Einstellungen = Deserialize(Of Settingsstruct())(fs)
-            fs.Dispose()
+            Using fs As FileStream = New FileStream(dirDir, FileMode.Open, FileAccess.Read)
+                Einstellungen = Deserialize(Of Settingsstruct())(fs)
+            End Using
         Catch
         End Try
     End Sub
@@ -161,9 +161,9 @@ Module MDL_Hauptmodul
     Public Sub SchreibeEinstellungen()
         Try
             Dim dirDir As String = Path.Combine(My.Settings.Datenverzeichnis, "settings.SC1")
-            Dim fs As FileStream = New FileStream(dirDir, FileMode.Create, FileAccess.Write)
-            Serialize(fs, Einstellungen)
-            fs.Dispose()
+            Using fs As FileStream = New FileStream(dirDir, FileMode.Create, FileAccess.Write)
+                Serialize(fs, Einstellungen)
+            End Using
         Catch
         End Try
     End Sub
@@ -198,8 +198,23 @@ Module MDL_Hauptmodul
 
     Public Function Deserialize(Of T)(ByVal strm As System.IO.Stream) As T
         Dim b As New BinaryFormatter()
+        ' The settings file may lie in a shared data folder, so it may name only the types that
+        ' SchreibeEinstellungen writes.
+        b.Binder = New EinstellungenBinder()
         Return CType(b.Deserialize(strm), T)
     End Function
+
+    ''' <summary>Resolves Settingsstruct, its array and Color; any other type name is refused.</summary>
+    Private Class EinstellungenBinder
+        Inherits System.Runtime.Serialization.SerializationBinder
+
+        Public Overrides Function BindToType(ByVal assemblyName As String, ByVal typeName As String) As Type
+            For Each Typ As Type In {GetType(Settingsstruct), GetType(Settingsstruct()), GetType(Color)}
+                If Typ.FullName = typeName Then Return Typ
+            Next
+            Throw New System.Runtime.Serialization.SerializationException("Unerwarteter Typ in den Einstellungen: " & typeName)
+        End Function
+    End Class
     Public Sub Warte(ByVal Sekunden As Double)
         Dim dblDauer As Double = Sekunden / 100000
         Dim aktZeit As Double

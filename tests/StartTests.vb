@@ -20,6 +20,12 @@ Public Class StartTests
         Assert.Equal(Color.YellowGreen, Einstellungen(1).KategorieFarbe)
         Assert.Equal(Color.DeepSkyBlue, Einstellungen(3).KategorieFarbe)
         Assert.Equal(Color.MediumTurquoise, Einstellungen(8).KategorieFarbe)
+        ' Other types in settings.SC1 are refused, not built.
+        Using Fremd As New MemoryStream()
+            Serialize(Fremd, New ArrayList From {"Kategorie"})
+            Fremd.Position = 0
+            Assert.Throws(Of Runtime.Serialization.SerializationException)(Function() Deserialize(Of Object)(Fremd))
+        End Using
     End Sub
 
     <Fact>
