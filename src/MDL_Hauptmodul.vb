@@ -216,7 +216,7 @@ Module MDL_Hauptmodul
         End Function
     End Class
     Public Sub Warte(ByVal Sekunden As Double)
-        Dim dblDauer As Double = Sekunden / 100000
+        Dim dblDauer As Double = Sekunden / 86400
         Dim aktZeit As Double
         aktZeit = Now.ToOADate
         Do While Now.ToOADate < (aktZeit + dblDauer)
