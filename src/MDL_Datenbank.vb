@@ -22,6 +22,7 @@ Module MDL_Datenbank
             MyConnection.Close()
             MyCommand.Dispose()
             MsgBox("Speicherfehler - bitte nochmals versuchen! Wenn dieser Fehler erscheint, bitte kurz beim Support nachfragen.")
+            istGeradeBeimSpeichern = False
             Exit Sub
         End Try
         Dim AktuelleSQL_Anweisung As String
@@ -31,11 +32,13 @@ Module MDL_Datenbank
 
         MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection)
         MyCommand.Parameters.AddWithValue("@VerknuepfteID", If(TerminID, ""))
-        MyCommand.ExecuteNonQuery()
-
-        MyCommand.Dispose()
-        MyConnection.Close()
-        istGeradeBeimSpeichern = False
+        Try
+            MyCommand.ExecuteNonQuery()
+        Finally
+            MyCommand.Dispose()
+            MyConnection.Close()
+            istGeradeBeimSpeichern = False
+        End Try
     End Sub
     ''' <summary>
     ''' Deletes the row with the InterneID of Termine(Terminindex). With LoescheSubTermine it
@@ -55,6 +58,7 @@ Module MDL_Datenbank
             MyConnection.Close()
             MyCommand.Dispose()
             MsgBox("Speicherfehler - bitte nochmals versuchen! Wenn dieser Fehler erscheint, bitte kurz beim Support nachfragen.")
+            istGeradeBeimSpeichern = False
             Exit Sub
         End Try
         Dim AktuelleSQL_Anweisung As String
@@ -65,11 +69,13 @@ Module MDL_Datenbank
         End If
         MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection)
         MyCommand.Parameters.AddWithValue("@ID", If(Termine(Terminindex).InterneID, ""))
-        MyCommand.ExecuteNonQuery()
-
-        MyCommand.Dispose()
-        MyConnection.Close()
-        istGeradeBeimSpeichern = False
+        Try
+            MyCommand.ExecuteNonQuery()
+        Finally
+            MyCommand.Dispose()
+            MyConnection.Close()
+            istGeradeBeimSpeichern = False
+        End Try
     End Sub
     ''' <summary>
     ''' Saving deletes by InterneID and then inserts, so the same call both creates a new
@@ -89,53 +95,63 @@ Module MDL_Datenbank
             MyConnection.Close()
             MyCommand.Dispose()
             MsgBox("Speicherfehler - bitte nochmals versuchen! Wenn dieser Fehler erscheint, bitte kurz beim Support nachfragen.")
+            istGeradeBeimSpeichern = False
             Exit Sub
         End Try
 
 
-        Dim AktuelleSQL_Anweisung As String
-        AktuelleSQL_Anweisung = "DELETE FROM Termine WHERE InterneID=?"
+        ' Delete and insert are one transaction: when the insert fails, the delete is undone and the
+        ' stored appointment stays.
+        Dim Transaktion As OleDbTransaction = MyConnection.BeginTransaction()
+        Try
+            Dim AktuelleSQL_Anweisung As String
+            AktuelleSQL_Anweisung = "DELETE FROM Termine WHERE InterneID=?"
 
-        MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection)
-        MyCommand.Parameters.AddWithValue("@InterneID", If(Termine(Terminindex).InterneID, ""))
-        MyCommand.ExecuteNonQuery()
-        MyCommand.Dispose()
+            MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection, Transaktion)
+            MyCommand.Parameters.AddWithValue("@InterneID", If(Termine(Terminindex).InterneID, ""))
+            MyCommand.ExecuteNonQuery()
+            MyCommand.Dispose()
 
-        ' OleDb binds "?" placeholders by position and ignores the parameter names, so the
-        ' AddWithValue calls below must stay in the same order as this column list: 22 columns, 22
-        ' placeholders. ID is left out because Jet fills the COUNTER column itself.
-        AktuelleSQL_Anweisung = "INSERT INTO Termine (InterneID, Tag, Monat, Jahr, TerminDatum, KurzText, LangText_memo, StartTagUndZeit, Bearbeiter, Email, Telefon, Verweis, EndTag, Endzeit, erledigt, Erstelltam, Geaendertam, Kategorie, FarbeINTEGER, Wiederholen, WiederholenBis, VerknuepfteID) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?);"
-        MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection)
-        MyCommand.Parameters.AddWithValue("@InterneID", Termine(Terminindex).InterneID.ToString)
-        ' Dates and numbers below go in as text from ToString and Jet converts them to the column
-        ' type, so dates rely on the current culture's format; erledigt alone goes in as a
-        ' Boolean.
-        MyCommand.Parameters.AddWithValue("@Tag", Termine(Terminindex).Tag.ToString)
-        MyCommand.Parameters.AddWithValue("@Monat", Termine(Terminindex).Monat.ToString)
-        MyCommand.Parameters.AddWithValue("@Jahr", Termine(Terminindex).Jahr.ToString)
-        MyCommand.Parameters.AddWithValue("@TerminDatum", Termine(Terminindex).TerminDatum.ToString)
-        MyCommand.Parameters.AddWithValue("@KurzText", If(Termine(Terminindex).KurzText, ""))
-        MyCommand.Parameters.AddWithValue("@LangText_memo", If(Termine(Terminindex).LangText_memo, ""))
-        MyCommand.Parameters.AddWithValue("@StartTagUndZeit", Termine(Terminindex).StartTagUndZeit.ToString)
-        MyCommand.Parameters.AddWithValue("@Bearbeiter", If(Termine(Terminindex).Bearbeiter, ""))
-        MyCommand.Parameters.AddWithValue("@Email", If(Termine(Terminindex).Email, ""))
-        MyCommand.Parameters.AddWithValue("@Telefon", If(Termine(Terminindex).Telefon, ""))
-        MyCommand.Parameters.AddWithValue("@Verweis", If(Termine(Terminindex).Verweis, ""))
-        MyCommand.Parameters.AddWithValue("@EndTag", Termine(Terminindex).EndTag.ToString)
-        MyCommand.Parameters.AddWithValue("@Endzeit", Termine(Terminindex).Endzeit.ToString)
-        MyCommand.Parameters.AddWithValue("@erledigt", Termine(Terminindex).erledigt)
-        MyCommand.Parameters.AddWithValue("@Erstelltam", Termine(Terminindex).Erstelltam.ToString)
-        MyCommand.Parameters.AddWithValue("@Geaendertam", Termine(Terminindex).Geaendertam.ToString)
-        MyCommand.Parameters.AddWithValue("@Kategorie", Termine(Terminindex).Kategorie.ToString)
-        MyCommand.Parameters.AddWithValue("@FarbeINTEGER", Termine(Terminindex).FarbeINTEGER.ToString)
-        MyCommand.Parameters.AddWithValue("@Wiederholen", If(Termine(Terminindex).Wiederholen, ""))
-        MyCommand.Parameters.AddWithValue("@WiederholenBis", Termine(Terminindex).WiederholenBis.ToString)
-        MyCommand.Parameters.AddWithValue("@VerknuepfteID", Termine(Terminindex).VerknuepfteID.ToString)
-        MyCommand.ExecuteNonQuery()
-
-        MyConnection.Close()
-        MyCommand.Dispose()
-        istGeradeBeimSpeichern = False
+            ' OleDb binds "?" placeholders by position and ignores the parameter names, so the
+            ' AddWithValue calls below must stay in the same order as this column list: 22 columns, 22
+            ' placeholders. ID is left out because Jet fills the COUNTER column itself.
+            AktuelleSQL_Anweisung = "INSERT INTO Termine (InterneID, Tag, Monat, Jahr, TerminDatum, KurzText, LangText_memo, StartTagUndZeit, Bearbeiter, Email, Telefon, Verweis, EndTag, Endzeit, erledigt, Erstelltam, Geaendertam, Kategorie, FarbeINTEGER, Wiederholen, WiederholenBis, VerknuepfteID) values (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?);"
+            MyCommand = New OleDbCommand(AktuelleSQL_Anweisung, MyConnection, Transaktion)
+            MyCommand.Parameters.AddWithValue("@InterneID", Termine(Terminindex).InterneID.ToString)
+            ' Dates and numbers below go in as text from ToString and Jet converts them to the column
+            ' type, so dates rely on the current culture's format; erledigt alone goes in as a
+            ' Boolean.
+            MyCommand.Parameters.AddWithValue("@Tag", Termine(Terminindex).Tag.ToString)
+            MyCommand.Parameters.AddWithValue("@Monat", Termine(Terminindex).Monat.ToString)
+            MyCommand.Parameters.AddWithValue("@Jahr", Termine(Terminindex).Jahr.ToString)
+            MyCommand.Parameters.AddWithValue("@TerminDatum", Termine(Terminindex).TerminDatum.ToString)
+            MyCommand.Parameters.AddWithValue("@KurzText", If(Termine(Terminindex).KurzText, ""))
+            MyCommand.Parameters.AddWithValue("@LangText_memo", If(Termine(Terminindex).LangText_memo, ""))
+            MyCommand.Parameters.AddWithValue("@StartTagUndZeit", Termine(Terminindex).StartTagUndZeit.ToString)
+            MyCommand.Parameters.AddWithValue("@Bearbeiter", If(Termine(Terminindex).Bearbeiter, ""))
+            MyCommand.Parameters.AddWithValue("@Email", If(Termine(Terminindex).Email, ""))
+            MyCommand.Parameters.AddWithValue("@Telefon", If(Termine(Terminindex).Telefon, ""))
+            MyCommand.Parameters.AddWithValue("@Verweis", If(Termine(Terminindex).Verweis, ""))
+            MyCommand.Parameters.AddWithValue("@EndTag", Termine(Terminindex).EndTag.ToString)
+            MyCommand.Parameters.AddWithValue("@Endzeit", Termine(Terminindex).Endzeit.ToString)
+            MyCommand.Parameters.AddWithValue("@erledigt", Termine(Terminindex).erledigt)
+            MyCommand.Parameters.AddWithValue("@Erstelltam", Termine(Terminindex).Erstelltam.ToString)
+            MyCommand.Parameters.AddWithValue("@Geaendertam", Termine(Terminindex).Geaendertam.ToString)
+            MyCommand.Parameters.AddWithValue("@Kategorie", Termine(Terminindex).Kategorie.ToString)
+            MyCommand.Parameters.AddWithValue("@FarbeINTEGER", Termine(Terminindex).FarbeINTEGER.ToString)
+            MyCommand.Parameters.AddWithValue("@Wiederholen", If(Termine(Terminindex).Wiederholen, ""))
+            MyCommand.Parameters.AddWithValue("@WiederholenBis", Termine(Terminindex).WiederholenBis.ToString)
+            MyCommand.Parameters.AddWithValue("@VerknuepfteID", Termine(Terminindex).VerknuepfteID.ToString)
+            MyCommand.ExecuteNonQuery()
+            Transaktion.Commit()
+        Catch
+            Transaktion.Rollback()
+            Throw
+        Finally
+            MyConnection.Close()
+            MyCommand.Dispose()
+            istGeradeBeimSpeichern = False
+        End Try
     End Sub
     ''' <summary>
     ''' ReDim without Preserve discards what Termine held and leaves slots 0 to MaxTermineEver
@@ -163,6 +179,7 @@ Module MDL_Datenbank
             MsgBox("Zugriffsfehler - bitte nochmals versuchen! Wenn dieser Fehler erscheint, bitte kurz beim Support nachfragen.")
             Myconnection.Close()
             MyCommand.Dispose()
+            MaxTermineLoaded = 0
             Exit Sub
         End Try
 
@@ -229,6 +246,7 @@ Module MDL_Datenbank
             MsgBox("Zugriffsfehler - bitte nochmals versuchen! Wenn dieser Fehler erscheint, bitte kurz beim Support nachfragen.")
             Myconnection.Close()
             MyCommand.Dispose()
+            MaxTermineLoaded = 0
             Exit Sub
         End Try
 

@@ -48,6 +48,10 @@ Public Class DatenbankTests
         Schreibe(1, "a", #12/15/2026 10:00:00 AM#, Text:="neu")
 
         Assert.Equal("neu", Assert.Single(TermineIm(12, 2026)).KurzText)
+        ' When the insert fails, the delete before it is undone.
+        Termine(0).VerknuepfteID = Nothing
+        Assert.Throws(Of NullReferenceException)(Sub() SchreibeTermin(0))
+        Assert.Equal("neu", Assert.Single(TermineIm(12, 2026)).KurzText)
     End Sub
 
     <Fact>

@@ -34,6 +34,22 @@ Namespace System.Data.OleDb
         Public Sub Dispose()
             Close()
         End Sub
+
+        Public Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction With {.Transaktion = Verbindung.BeginTransaction()}
+        End Function
+    End Class
+
+    Public Class OleDbTransaction
+        Friend Transaktion As SqliteTransaction
+
+        Public Sub Commit()
+            Transaktion.Commit()
+        End Sub
+
+        Public Sub Rollback()
+            Transaktion.Rollback()
+        End Sub
     End Class
 
     Public Class OleDbParameterCollection
@@ -47,6 +63,7 @@ Namespace System.Data.OleDb
     Public Class OleDbCommand
         Public Property Connection As OleDbConnection
         Public Property CommandText As String
+        Public Property Transaction As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
@@ -55,6 +72,11 @@ Namespace System.Data.OleDb
         Public Sub New(ByVal Sql As String, ByVal Verbindung As OleDbConnection)
             CommandText = Sql
             Connection = Verbindung
+        End Sub
+
+        Public Sub New(ByVal Sql As String, ByVal Verbindung As OleDbConnection, ByVal Transaktion As OleDbTransaction)
+            Me.New(Sql, Verbindung)
+            Transaction = Transaktion
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
@@ -83,7 +105,7 @@ Namespace System.Data.OleDb
                 Sql = Regex.Replace(Sql, "\bCOUNTER\b", "INTEGER", RegexOptions.IgnoreCase)
                 Sql = Regex.Replace(Sql, "\bMemo\b", "Text", RegexOptions.IgnoreCase)
             End If
-            Dim Befehl As New SqliteCommand(Sql, Connection.Verbindung)
+            Dim Befehl As New SqliteCommand(Sql, Connection.Verbindung, If(Transaction Is Nothing, Nothing, Transaction.Transaktion))
             Dim Spalten As List(Of String) = SpaltenDerParameter(Sql)
             Dim Typen As Dictionary(Of String, String) = SpaltenTypen(Sql)
             For i As Integer = 0 To Parameters.Werte.Count - 1
