@@ -300,6 +300,7 @@ Module MDL_Datenbank
         Dim catalog As Object
         catalog = CreateObject("ADOX.Catalog")
         catalog.create("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";")
+        catalog.ActiveConnection.Close()
         Dim cnT As OleDbConnection = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";")
         cnT.Open()
 
