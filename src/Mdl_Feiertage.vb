@@ -70,8 +70,8 @@ Module Mdl_Feiertage
     End Function
     ''' <summary>
     ''' Each day holds one name and later writes win. On 1 May "Tag der Arbeit (D)" replaces
-    ''' "Staatsfeiertag (Ö)", and Pfingstsonntag replaces Muttertag when both fall on the same
-    ''' Sunday.
+    ''' "Staatsfeiertag (Ö)", Pfingstsonntag replaces Muttertag when both fall on the same Sunday,
+    ''' and Ostersonntag replaces Beginn der Sommerzeit, as in 2024.
     ''' </summary>
     Public Sub GetAlleFeiertag(JahrA As Integer)
         Feiertageberechnetfuer = JahrA
@@ -96,6 +96,9 @@ Module Mdl_Feiertage
         FeiertagA(Date.Parse("01.05." & JahrA).DayOfYear) = "Tag der Arbeit (D)"
         FeiertagA(Date.Parse("06.12." & JahrA).DayOfYear) = "Nikolaus"
 
+        FeiertagA(GetBeginnSommerzeit(JahrA).DayOfYear) = "Beginn der Sommerzeit"
+        FeiertagA(GetBeginnWinterzeit(JahrA).DayOfYear) = "Beginn der Winterzeit"
+
         FeiertagA(EasterDay.DayOfYear) = "Ostersonntag"
         FeiertagA(DateAdd("d", 1, EasterDay).DayOfYear) = "Ostermontag"
         FeiertagA(DateAdd("d", -2, EasterDay).DayOfYear) = "Karfreitag"
@@ -104,9 +107,6 @@ Module Mdl_Feiertage
         FeiertagA(DateAdd("d", 39, EasterDay).DayOfYear) = "Christi Himmelfahrt"
         FeiertagA(DateAdd("d", -46, EasterDay).DayOfYear) = "Aschermittwoch"
         FeiertagA(DateAdd("d", 60, EasterDay).DayOfYear) = "Fronleichnam"
-
-        FeiertagA(GetBeginnSommerzeit(JahrA).DayOfYear) = "Beginn der Sommerzeit"
-        FeiertagA(GetBeginnWinterzeit(JahrA).DayOfYear) = "Beginn der Winterzeit"
 
         FeiertagA(Date.Parse("08.12." & JahrA).DayOfYear) = "Unbefleckte Empfängnis Mariens"
 
