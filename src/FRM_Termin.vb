@@ -44,7 +44,7 @@ Public Class FRM_Termin
 
         '' LABEL DATUM
 
-        Label_Datum.Text = WeekdayName(Weekday(Termine(GewaehlterEintragIndex).TerminDatum, FirstDayOfWeek.Monday), False, FirstDayOfWeek.System) + ", " + Format(Termine(GewaehlterEintragIndex).TerminDatum, "dd. MMMM yyyy")
+        Label_Datum.Text = WeekdayName(Weekday(Termine(GewaehlterEintragIndex).TerminDatum, FirstDayOfWeek.Monday), False, FirstDayOfWeek.Monday) + ", " + Format(Termine(GewaehlterEintragIndex).TerminDatum, "dd. MMMM yyyy")
 
         ''LABEL ZEIT
 
@@ -163,6 +163,9 @@ Public Class FRM_Termin
                     + "Bearbeiter: " + Termine(GewaehlterEintragIndex).Bearbeiter + vbNewLine _
                     + "Verweis: " + Termine(GewaehlterEintragIndex).Verweis
 
+        ' "%", "&", "#" and "?" would end or garble the body in the link, so they are escaped as
+        ' well, "%" first.
+        mailBody = Replace(Replace(Replace(Replace(mailBody, "%", "%25"), "&", "%26"), "#", "%23"), "?", "%3F")
         mailBody = Replace(mailBody, " ", "%20")
         ' vbNewLine equals vbCrLf here, so each line break in the body becomes a single %0D.
         mailBody = Replace(mailBody, vbCrLf, "%0D")
@@ -195,7 +198,7 @@ Public Class FRM_Termin
         '' LABEL DATUM
 
         Dim druckDatum As String
-        druckDatum = WeekdayName(Weekday(Termine(GewaehlterEintragIndex).TerminDatum, FirstDayOfWeek.Monday), False, FirstDayOfWeek.System) + ", " + Format(Termine(GewaehlterEintragIndex).TerminDatum, "dd. MMMM yyyy")
+        druckDatum = WeekdayName(Weekday(Termine(GewaehlterEintragIndex).TerminDatum, FirstDayOfWeek.Monday), False, FirstDayOfWeek.Monday) + ", " + Format(Termine(GewaehlterEintragIndex).TerminDatum, "dd. MMMM yyyy")
         e.Graphics.DrawString(druckDatum, New Font("arial", 30), Brushes.Black, New Point(30, 30))
 
         ''LABEL ZEIT

@@ -84,11 +84,12 @@ Public Class FRM_TerminBearbeiten
             LoescheTermin(GewaehlterEintragIndex, True)
         End If
 
+        ' The combo also accepts typed text; anything but the two repetitions saves a single entry.
+        If ComboBox_Wiederholen.Text <> "jährlich" And ComboBox_Wiederholen.Text <> "monatlich" Then ComboBox_Wiederholen.Text = "keine"
         SpeichereFormularDatenDerTermine()
 
         ' Timed entries and one-day whole-day entries take the repetition path, while multi-day
-        ' spans never repeat. Only the three exact combo texts write anything; the combo also
-        ' accepts typed text.
+        ' spans never repeat.
         If CheckBox_GanzerTag.Checked = False Or TextBox_Startdatum.Text = TextBox_StartUhrzeit_und_EndDatum.Text Then
             If ComboBox_Wiederholen.Text = "keine" Then
                 SchreibeTermin(GewaehlterEintragIndex)
@@ -159,13 +160,14 @@ Public Class FRM_TerminBearbeiten
         Dim Enddate As Date
         Startdate = DateTime.Parse(TextBox_Startdatum.Text)
         Enddate = DateTime.Parse(TextBox_WiederholungBis.Text)
-        ' Years are approximated as days divided by 365, and the Double is rounded to the nearest
-        ' Integer on assignment. A default end ten years ahead spans 3652 or 3653 days and gives
-        ' 10 follow entries; 547 days give 1, and 548 give 2.
-        Dim JahreDifferenz As Integer = DateDiff("d", Startdate, Enddate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 365
+        ' Calendar years from start to end, less one when that many years from the start would lie
+        ' after the end. A default end ten years ahead gives 10 follow entries; an end one and a
+        ' half years ahead gives 1.
+        Dim JahreDifferenz As Integer = DateDiff("yyyy", Startdate, Enddate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+        If Startdate.AddYears(JahreDifferenz) > Enddate Then JahreDifferenz -= 1
 
-        ' With 182 days or fewer between start and end, or an end before the start, the quotient
-        ' is 0 and only the head entry marked "j" has been written.
+        ' With an end less than a year after the start, or before it, the count is below 1 and only
+        ' the head entry marked "j" has been written.
         If JahreDifferenz < 1 Then Exit Sub
 
         For I As Integer = 1 To JahreDifferenz
@@ -193,12 +195,14 @@ Public Class FRM_TerminBearbeiten
         Dim Enddate As Date
         Startdate = DateTime.Parse(TextBox_Startdatum.Text)
         Enddate = DateTime.Parse(TextBox_WiederholungBis.Text)
-        ' Months are approximated as days divided by 30, rounded on assignment. A default end
-        ' twelve months ahead is 365 or 366 days, so 12.2 rounds to 12 follow entries.
-        Dim MonateDifferenz As Integer = DateDiff("d", Startdate, Enddate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1) / 30
+        ' Calendar months from start to end, less one when that many months from the start would
+        ' lie after the end. A default end twelve months ahead gives 12 follow entries; from 17.12.
+        ' to 02.01. there is none.
+        Dim MonateDifferenz As Integer = DateDiff("m", Startdate, Enddate, FirstDayOfWeek.Sunday, FirstWeekOfYear.Jan1)
+        If Startdate.AddMonths(MonateDifferenz) > Enddate Then MonateDifferenz -= 1
 
-        ' With 15 days or fewer the quotient rounds to 0, and only the head entry marked "m" has
-        ' been written.
+        ' With an end less than a month after the start, or before it, the count is below 1 and
+        ' only the head entry marked "m" has been written.
         If MonateDifferenz < 1 Then Exit Sub
 
         For I As Integer = 1 To MonateDifferenz
@@ -408,13 +412,14 @@ Public Class FRM_TerminBearbeiten
     Private Sub Datumsfelder_LostFocus(sender As Object, e As EventArgs) Handles TextBox_Startdatum.LostFocus, TextBox_EndUhrzeit.LostFocus, TextBox_StartUhrzeit_und_EndDatum.LostFocus
         Dim Datum As DateTime
 
-        ' In whole-day mode both boxes hold dates. An unreadable start is replaced by today, and
-        ' the end box is then left for the next call.
+        ' In whole-day mode both boxes hold dates. An unreadable start is replaced by today, and a
+        ' second pass then checks the end box.
         If CheckBox_GanzerTag.Checked = True Then
 
             If DateTime.TryParse(TextBox_Startdatum.Text, Datum) = False Then
                 MessageBox.Show("Datum ungültig!", "Datum ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TextBox_Startdatum.Text = Format(Now, "dd.MM.yyyy")
+                Datumsfelder_LostFocus(sender, e)
             Else
                 If DateTime.TryParse(TextBox_StartUhrzeit_und_EndDatum.Text, Datum) = False Then
                     MessageBox.Show("Datum ungültig!", "Datum ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -429,7 +434,9 @@ Public Class FRM_TerminBearbeiten
             If DateTime.TryParse(TextBox_Startdatum.Text, Datum) = False Then
                 MessageBox.Show("Datum ungültig!", "Datum ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 TextBox_Startdatum.Text = Format(Now, "dd.MM.yyyy")
-                ' Every fallback exits early, so the start and end comparison below is skipped.
+                ' The start is readable now, so a second pass checks the times. Every time fallback
+                ' exits early, so the start and end comparison below is skipped.
+                Datumsfelder_LostFocus(sender, e)
                 Exit Sub
             Else
                 ' In timed mode short inputs are expanded: "9" becomes "09:00", "14" and "14:"
@@ -640,9 +647,9 @@ Public Class FRM_TerminBearbeiten
         ' The pick is written to the record at once, not only to the box.
         Termine(GewaehlterEintragIndex).TerminDatum = MonthCalendar_start.SelectionStart
         MonthCalendar_start.Visible = False
-        ' Repetition is offered only when the start and end texts are equal. Otherwise the choice
-        ' is reset to "keine".
-        If TextBox_Startdatum.Text = TextBox_StartUhrzeit_und_EndDatum.Text Then
+        ' Repetition is offered for timed entries, and for whole-day entries only when the start and
+        ' end texts are equal. Otherwise the choice is reset to "keine".
+        If CheckBox_GanzerTag.Checked = False Or TextBox_Startdatum.Text = TextBox_StartUhrzeit_und_EndDatum.Text Then
             Panel_Wiederholung.Visible = True
         Else : Panel_Wiederholung.Visible = False
             ComboBox_Wiederholen.Text = "keine"

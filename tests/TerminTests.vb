@@ -61,6 +61,20 @@ Public Class TerminTests
                             End Sub)
             Assert.Equal({"Datum ungültig!", "Uhrzeit ungültig!"}, Antworten.Texte)
         End Using
+        ' Saving with both boxes unreadable replaces both, in either mode.
+        For Each GanzerTag As Boolean In {False, True}
+            Using Antworten As New Dialoge()
+                NeuerTermin(15, Sub(F)
+                                    F.TextBox_Kurztext.Text = "Termin"
+                                    If GanzerTag Then Ereignis(F.CheckBox_GanzerTag, "OnClick")
+                                    F.TextBox_Startdatum.Text = "Montag"
+                                    F.TextBox_StartUhrzeit_und_EndDatum.Text = "Dienstag"
+                                    F.Button_Schliessen.PerformClick()
+                                End Sub)
+                Assert.Equal({"Datum ungültig!", If(GanzerTag, "Datum ungültig!", "Uhrzeit ungültig!")}, Antworten.Texte)
+            End Using
+        Next
+        Assert.Equal({Now.Day, Now.Day}, Tage(TermineIm(Now.Month, Now.Year)))
     End Sub
 
     <Fact>
@@ -89,13 +103,16 @@ Public Class TerminTests
     End Sub
 
     <Theory>
-    <InlineData(1, 12, 1)>
-    <InlineData(2, 10, 12)>
-    Sub Wiederholung_BisZumVorgegebenenEnde(Art As Integer, Anzahl As Integer, MonateJeSchritt As Integer)
+    <InlineData(1, 12, 1, Nothing)>
+    <InlineData(2, 10, 12, Nothing)>
+    <InlineData(1, 0, 1, "31.12.2026")>
+    <InlineData(2, 1, 12, "15.06.2028")>
+    Sub Wiederholung_BisZumVorgegebenenEnde(Art As Integer, Anzahl As Integer, MonateJeSchritt As Integer, Bis As String)
         NeuerDatenordner()
         NeuerTermin(15, Sub(F)
                             F.TextBox_Kurztext.Text = "Serie"
                             F.ComboBox_Wiederholen.SelectedIndex = Art
+                            If Bis IsNot Nothing Then F.TextBox_WiederholungBis.Text = Bis
                             F.Button_Schliessen.PerformClick()
                         End Sub)
 
@@ -147,6 +164,10 @@ Public Class TerminTests
         NeuerGanztaegigerTermin(2, "Messe")
         NeuerGanztaegigerTermin(20, "Urlaub", "22.12.2026")
 
+        ' The weekday's name does not depend on the culture's first day of the week.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        ZeigeTermin(1, Sub(F) Assert.Equal("Tuesday, 15. December 2026", F.Label_Datum.Text))
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         ZeigeTermin(1, Sub(F)
                            Assert.Equal("Dienstag, 15. Dezember 2026", F.Label_Datum.Text)
                            Assert.Equal("10:00 Uhr - 10:30 Uhr", F.Label_Uhrzeit.Text)
@@ -190,6 +211,26 @@ Public Class TerminTests
         Assert.Equal("neu", Assert.Single(TermineIm(12, 2026)).KurzText)
         Assert.Equal("neu", Assert.Single(TermineIm(6, 2027)).KurzText)
         Assert.Equal("neu", Assert.Single(TermineIm(12, 2027)).KurzText)
+
+        ' A start picked from the calendar keeps the repetition of a timed entry.
+        LadeTermine(12, 2026)
+        GewaehlterEintragIndex = 0
+        ZeigeModal(Formulare.FRM_TerminBearbeiten, Sub()
+                                                       With Formulare.FRM_TerminBearbeiten
+                                                           .MonthCalendar_start.SetDate(#12/16/2026#)
+                                                           Ereignis(.MonthCalendar_start, "OnDateSelected", New DateRangeEventArgs(#12/16/2026#, #12/16/2026#))
+                                                           .Button_Schliessen.PerformClick()
+                                                       End With
+                                                   End Sub)
+        Assert.Equal(16, Assert.Single(TermineIm(6, 2027)).Tag)
+        ' Typed text that names no repetition saves the entry alone.
+        LadeTermine(12, 2026)
+        ZeigeModal(Formulare.FRM_TerminBearbeiten, Sub()
+                                                       Formulare.FRM_TerminBearbeiten.ComboBox_Wiederholen.Text = "wöchentlich"
+                                                       Formulare.FRM_TerminBearbeiten.Button_Schliessen.PerformClick()
+                                                   End Sub)
+        Assert.Equal("keine", Assert.Single(TermineIm(12, 2026)).Wiederholen)
+        Assert.Empty(TermineIm(6, 2027))
     End Sub
 
     <Fact>
