@@ -63,7 +63,7 @@ Namespace System.Data.OleDb
     Public Class OleDbCommand
         Public Property Connection As OleDbConnection
         Public Property CommandText As String
-        Public Property Transaction As OleDbTransaction
+        Private ReadOnly Transaktion As OleDbTransaction
         Public ReadOnly Property Parameters As New OleDbParameterCollection
 
         Public Sub New()
@@ -76,7 +76,7 @@ Namespace System.Data.OleDb
 
         Public Sub New(ByVal Sql As String, ByVal Verbindung As OleDbConnection, ByVal Transaktion As OleDbTransaction)
             Me.New(Sql, Verbindung)
-            Transaction = Transaktion
+            Me.Transaktion = Transaktion
         End Sub
 
         Public Function ExecuteNonQuery() As Integer
@@ -105,7 +105,7 @@ Namespace System.Data.OleDb
                 Sql = Regex.Replace(Sql, "\bCOUNTER\b", "INTEGER", RegexOptions.IgnoreCase)
                 Sql = Regex.Replace(Sql, "\bMemo\b", "Text", RegexOptions.IgnoreCase)
             End If
-            Dim Befehl As New SqliteCommand(Sql, Connection.Verbindung, If(Transaction Is Nothing, Nothing, Transaction.Transaktion))
+            Dim Befehl As New SqliteCommand(Sql, Connection.Verbindung, Transaktion?.Transaktion)
             Dim Spalten As List(Of String) = SpaltenDerParameter(Sql)
             Dim Typen As Dictionary(Of String, String) = SpaltenTypen(Sql)
             For i As Integer = 0 To Parameters.Werte.Count - 1
