@@ -7,9 +7,8 @@ Module Mdl_Feiertage
     Public FeiertagA() As String = New String(366) {}
 
     Public Function GetFeiertag(tag As Integer, monat As Integer, jahr As Integer) As String
-        ' VB reads this as (jahr = Feiertageberechnetfuer) = False, so the table is only rebuilt
-        ' when the year changes.
-        If jahr = Feiertageberechnetfuer = False Then
+        ' The table is only rebuilt when the year changes.
+        If jahr <> Feiertageberechnetfuer Then
             GetAlleFeiertag(jahr)
         End If
         ' Date.Parse reads the dotted string in the current culture, which must take it as
@@ -18,11 +17,11 @@ Module Mdl_Feiertage
     End Function
 
     ''' <summary>
-    ''' Gregorian Easter Sunday. For 2024: Z1 = 11, c1 = 21, s2 = 3, S1 = 1, mT = 19 and tAg = 25;
+    ''' Gregorian Easter Sunday. For 2024: Z1 = 11, c1 = 21, s2 = 3, S1 = 1, mT = 19 and Tag = 25;
     ''' adding 6 gives 31 March.
     ''' </summary>
     Public Function Ostern(year As Integer) As DateTime
-        Dim tAg As Integer
+        Dim Tag As Integer
         Dim Monat As Integer
         Dim S1 As Integer
         Dim s2 As Integer
@@ -43,30 +42,27 @@ Module Mdl_Feiertage
 
         ' AndAlso binds tighter than OrElse. mT = 24 would give 19 April, and mT = 25 with Z1 > 11
         ' would give 18 April; each is moved one day earlier.
-        If mT = 25 AndAlso Z1 > 11 OrElse mT = 24 _
-        Then
+        If mT = 25 AndAlso Z1 > 11 OrElse mT = 24 Then
             mT += 1
         End If
-        tAg = 44 - mT
+        Tag = 44 - mT
 
-        If tAg < 21 _
-      Then
-            tAg += 30
+        If Tag < 21 Then
+            Tag += 30
         End If
 
         ' This always adds 1 to 7, so the result is the Sunday strictly after the full moon date,
         ' between 22 March and 25 April.
-        tAg += (7 - (m1 + tAg) Mod 7)
+        Tag += (7 - (m1 + Tag) Mod 7)
 
-        If tAg > 31 _
-        Then
+        If Tag > 31 Then
             Monat = 4
-            tAg -= 31
+            Tag -= 31
         Else
             Monat = 3
         End If
 
-        Return New Date(year, Monat, tAg)
+        Return New Date(year, Monat, Tag)
     End Function
     ''' <summary>
     ''' Each day holds one name and later writes win. On 1 May "Tag der Arbeit (D)" replaces
@@ -77,7 +73,6 @@ Module Mdl_Feiertage
         Feiertageberechnetfuer = JahrA
         FeiertagA = New String(366) {}
         Dim EasterDay As Date = Ostern(JahrA)
-        Dim EndOfAdvent As Date = GetViertenAdvent(JahrA)
 
         FeiertagA(GetMuttertag(JahrA).DayOfYear) = "Muttertag"
 
