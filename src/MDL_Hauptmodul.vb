@@ -58,9 +58,9 @@ Module MDL_Hauptmodul
             End Function), 0)
         If If(Environment.OSVersion.Platform = PlatformID.Unix, MonoInstanzen, System.Diagnostics.Process.GetProcessesByName(System.Reflection.Assembly.GetExecutingAssembly().GetName().Name).Length) > 1 Then
             Dim processes() As Process = System.Diagnostics.Process.GetProcesses()
-            For Each processab As Process In processes
-                If processab.ProcessName.Contains("Simple Calendar") Then
-                    Dim hwnd As IntPtr = Win32Api.FindWindow(Nothing, processab.MainWindowTitle)
+            For Each Prozess As Process In processes
+                If Prozess.ProcessName.Contains("Simple Calendar") Then
+                    Dim hwnd As IntPtr = Win32Api.FindWindow(Nothing, Prozess.MainWindowTitle)
                     If Not hwnd.Equals(IntPtr.Zero) Then
                         Win32Api.SetForegroundWindow(hwnd)
                         Win32Api.ShowWindow(hwnd, 9)
@@ -83,8 +83,8 @@ Module MDL_Hauptmodul
 
         If My.Settings.Datenverzeichnis <> "" Then
             If Directory.Exists(My.Settings.Datenverzeichnis) = False Then
-                Dim msbxe As DialogResult = MessageBox.Show("Auf den Datenordner '" & My.Settings.Datenverzeichnis & "' kann nicht zugegriffen werden. Soll der lokale Anwendungs-Ordner als Datenordner verwendet werden?", "Kein Zugriff auf Datenordner", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                If msbxe = DialogResult.No Then End
+                Dim Antwort As DialogResult = MessageBox.Show("Auf den Datenordner '" & My.Settings.Datenverzeichnis & "' kann nicht zugegriffen werden. Soll der lokale Anwendungs-Ordner als Datenordner verwendet werden?", "Kein Zugriff auf Datenordner", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                If Antwort = DialogResult.No Then End
                 My.Settings.Datenverzeichnis = "c:\SimpleCalendar"
             End If
         Else
@@ -129,9 +129,9 @@ Module MDL_Hauptmodul
 
     Public Sub LadeEinstellungen()
         Try
-            Dim dirDir As String = Path.Combine(My.Settings.Datenverzeichnis, "settings.SC1")
+            Dim EinstellungsDatei As String = Path.Combine(My.Settings.Datenverzeichnis, "settings.SC1")
             ReDim Einstellungen(10)
-            If Not File.Exists(dirDir) Then
+            If Not File.Exists(EinstellungsDatei) Then
                 Einstellungen(1).KategorieFarbe = Color.YellowGreen
                 Einstellungen(1).KategorieName = ""
                 Einstellungen(2).KategorieFarbe = Color.Orange
@@ -151,7 +151,7 @@ Module MDL_Hauptmodul
                 SchreibeEinstellungen()
                 Exit Sub
             End If
-            Using fs As FileStream = New FileStream(dirDir, FileMode.Open, FileAccess.Read)
+            Using fs As FileStream = New FileStream(EinstellungsDatei, FileMode.Open, FileAccess.Read)
                 Einstellungen = Deserialize(Of Settingsstruct())(fs)
             End Using
         Catch
@@ -160,8 +160,8 @@ Module MDL_Hauptmodul
 
     Public Sub SchreibeEinstellungen()
         Try
-            Dim dirDir As String = Path.Combine(My.Settings.Datenverzeichnis, "settings.SC1")
-            Using fs As FileStream = New FileStream(dirDir, FileMode.Create, FileAccess.Write)
+            Dim EinstellungsDatei As String = Path.Combine(My.Settings.Datenverzeichnis, "settings.SC1")
+            Using fs As FileStream = New FileStream(EinstellungsDatei, FileMode.Create, FileAccess.Write)
                 Serialize(fs, Einstellungen)
             End Using
         Catch
@@ -229,7 +229,6 @@ Module MDL_Hauptmodul
 
     Public Function GetHelligkeit(ByVal Farbe As Color) As Integer
         Dim rgbWert As Integer = (CInt(Farbe.R) + CInt(Farbe.G) + CInt(Farbe.B)) / 3
-        Dim hslWert As Integer = Farbe.GetBrightness
         Return rgbWert
     End Function
 
