@@ -296,7 +296,7 @@ Module MDL_Datenbank
     ''' here only run it when the file does not exist yet.
     ''' </summary>
     Sub ErstelleDatenbank(ByVal sDatabasePath As String, ByVal DatenBankPasswort As String, ByVal DatenStruktur As Object, ByVal Tabelle As String)
-        Dim TerminE, Datentyp, Feldbezeichnung As String
+        Dim AktuelleSQL_Anweisung, Datentyp, Feldbezeichnung As String
         Dim catalog As Object
         catalog = CreateObject("ADOX.Catalog")
         catalog.create("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";")
@@ -304,7 +304,7 @@ Module MDL_Datenbank
         Dim cnT As OleDbConnection = New System.Data.OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & sDatabasePath & "; Jet OLEDB:Database Password=" & DatenBankPasswort & ";")
         cnT.Open()
 
-        TerminE = "CREATE TABLE " & Tabelle & "(ID COUNTER NOT NULL CONSTRAINT PK_ID_no PRIMARY KEY "
+        AktuelleSQL_Anweisung = "CREATE TABLE " & Tabelle & "(ID COUNTER NOT NULL CONSTRAINT PK_ID_no PRIMARY KEY "
 
         ' The statements in this module name their columns, so the order in which GetFields
         ' returns the fields does not matter.
@@ -319,25 +319,25 @@ Module MDL_Datenbank
             Select Case Datentyp
                 Case "System.String"
                     If Right(Feldbezeichnung, 4) = "memo" Then
-                        TerminE = TerminE + ", " & Feldbezeichnung & " Memo WITH COMPRESSION"
+                        AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " Memo WITH COMPRESSION"
                     Else
-                        TerminE = TerminE + ", " & Feldbezeichnung & " Text(255) WITH COMPRESSION"
+                        AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " Text(255) WITH COMPRESSION"
                     End If
                 Case "System.Boolean"
-                    TerminE = TerminE + ", " & Feldbezeichnung & " YesNo"
+                    AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " YesNo"
                 Case "System.Int32", "System.Int64"
-                    TerminE = TerminE + ", " & Feldbezeichnung & " Integer default 0"
+                    AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " Integer default 0"
                 Case "System.Double"
-                    TerminE = TerminE + ", " & Feldbezeichnung & " Double default 0"
+                    AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " Double default 0"
                 Case "System.DateTime"
-                    TerminE = TerminE + ", " & Feldbezeichnung & " DATETIME"
+                    AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ", " & Feldbezeichnung & " DATETIME"
 
             End Select
 
         Next
-        TerminE = TerminE + ")"
+        AktuelleSQL_Anweisung = AktuelleSQL_Anweisung + ")"
 
-        Dim cmdT As OleDbCommand = New OleDbCommand(TerminE, cnT)
+        Dim cmdT As OleDbCommand = New OleDbCommand(AktuelleSQL_Anweisung, cnT)
         cmdT.ExecuteNonQuery()
         cmdT.Dispose()
         cnT.Close()
