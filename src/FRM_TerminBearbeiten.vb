@@ -239,7 +239,7 @@ Public Class FRM_TerminBearbeiten
         Me.Close()
     End Sub
 
-    Private Sub Panel_Farbe1_Click(sender As Object, e As EventArgs) Handles Label_Farbe1.Click, Label_Farbe2.Click, Label_Farbe3.Click, Label_Farbe4.Click, Label_Farbe5.Click, Label_Farbe6.Click, Label_Farbe7.Click, Label_Farbe8.Click
+    Private Sub Label_Farbe_Click(sender As Object, e As EventArgs) Handles Label_Farbe1.Click, Label_Farbe2.Click, Label_Farbe3.Click, Label_Farbe4.Click, Label_Farbe5.Click, Label_Farbe6.Click, Label_Farbe7.Click, Label_Farbe8.Click
         ' Tags "1" to "8" give the category, and 9 is used for the individual colour. FarbeINTEGER
         ' follows from the header panel on save.
         Panel_Farbe.BackColor = CType(sender, Label).BackColor
@@ -472,8 +472,7 @@ Public Class FRM_TerminBearbeiten
                             End If
                             TextBox_EndUhrzeit.Text = DateTime.Parse(.Text).AddHours(1).ToString("HH:mm")
                         ElseIf .Text.Length = 4 And InStr(.Text, ":") = 0 Then
-                            Dim S As String = Strings.Left(.Text, 2) & ":" + Strings.Right(.Text, 2)
-                            .Text = S
+                            .Text = Strings.Left(.Text, 2) & ":" + Strings.Right(.Text, 2)
                             If DateTime.TryParse(.Text, Datum) = False Then
                                 MessageBox.Show("Uhrzeit ungültig!", "Uhrzeit ungültig!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                                 .Text = "10:30"
