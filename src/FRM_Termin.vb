@@ -179,10 +179,8 @@ Public Class FRM_Termin
 
         ' Printing starts only when the user confirms the print dialog. Cancel prints nothing.
         If PrintDialog1.ShowDialog() = DialogResult.OK Then
-            Using vorschauDialog As New PrintPreviewDialog
-                PrintDocument1.DocumentName = "Test"
-                PrintDocument1.Print()
-            End Using
+            PrintDocument1.DocumentName = "Test"
+            PrintDocument1.Print()
         End If
 
     End Sub
